@@ -8,7 +8,15 @@ Module Translations
         {"Information", "Information"},
         {"Starten oder Beenden des Dienstes 'NetIO-server' fehlgeschlagen. Fehler: {0}", "Starting or stopping the service 'NetIO-server' failed. Error: {0}"},
         {"Starten oder Beenden des Dienstes 'NetIO-server' fehlgeschlagen. Fehlercode: {0}", "Starting or stopping the service 'NetIO-server' failed. Error code: {0}"},
-        {"Neustart mit Administratorrechten fehlgeschlagen. Fehler: {0}", "Restarting with administrator rights failed. Error: {0}"}
+        {"Neustart mit Administratorrechten fehlgeschlagen. Fehler: {0}", "Restarting with administrator rights failed. Error: {0}"},
+        {"Bereit", "Ready"},
+        {"Portabel", "Portable"},
+        {"Installiert", "Installed"},
+        {"Client-Modus", "Client mode"},
+        {"Server-Modus", "Server mode"},
+        {"Server läuft ({0} {1})", "Server running ({0} {1})"},
+        {"Der Port muss eine ganze Zahl von 1 bis 65535 sein.", "The port must be a whole number from 1 to 65535."},
+        {"netio konnte nicht gestartet werden ({0}): {1}", "netio could not be started ({0}): {1}"}
     }
 
     ''' <summary>
