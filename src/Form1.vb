@@ -1,4 +1,8 @@
+Imports System.ComponentModel
+Imports System.Text
+Imports System.Text.RegularExpressions
 Imports NLog
+Imports Speedometer.Ixlano.System.Net.NetworkInformation.Myping
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class Form1
@@ -252,11 +256,292 @@ Partial Public Class Form1
     Private Sub btn_Start_Click(sender As Object, e As EventArgs) Handles btn_Start.Click
         If bol_servermode Then
             If proc_netio_server Is Nothing Then StartServer() Else StopServer()
+        ElseIf bgw_netio.IsBusy Then
+            CancelRun()
+        Else
+            StartRun()
         End If
     End Sub
 
     Private Sub Form1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         StopServer()
+        If bgw_netio.IsBusy Then CancelRun()
+    End Sub
+
+#End Region
+
+#Region "Client test run"
+
+    ' The netio client of the running test, Nothing while none runs
+    Dim proc_netio_client As Process
+    ' End time and remote host of the last finished run; Nothing before the first one
+    Dim dat_lastrun As Date
+    Dim str_remotehost As String
+
+    Private ReadOnly PingSizes() As Integer = {32, 64, 128, 256, 512, 1024}
+    Private ReadOnly NetioSizes() As String = {"1k", "2k", "4k", "8k", "16k", "32k"}
+
+    Private Function PingLabels() As Label()
+        Return {lbl_ping_32b, lbl_ping_64b, lbl_ping_128b, lbl_ping_256b, lbl_ping_512b, lbl_ping_1024b}
+    End Function
+
+    Private Function TxLabels() As Label()
+        Return {lbl_netio_1k_TX, lbl_netio_2k_TX, lbl_netio_4k_TX, lbl_netio_8k_TX, lbl_netio_16k_TX, lbl_netio_32k_TX}
+    End Function
+
+    Private Function RxLabels() As Label()
+        Return {lbl_netio_1k_RX, lbl_netio_2k_RX, lbl_netio_4k_RX, lbl_netio_8k_RX, lbl_netio_16k_RX, lbl_netio_32k_RX}
+    End Function
+
+    Private Sub StartRun()
+        If txt_IP.Text.Trim() = "" Then
+            MsgBox(Translations.Gettranslation("Bitte die IP-Adresse des Gegenübers eingeben."), vbOKOnly + vbExclamation, CaptionBoxNames.Error_Box)
+            Exit Sub
+        End If
+        If Not cb_Ping.Checked AndAlso Not cb_NetIO.Checked Then
+            MsgBox(Translations.Gettranslation("Bitte mindestens einen Test (Ping oder NetIO) auswählen."), vbOKOnly + vbExclamation, CaptionBoxNames.Error_Box)
+            Exit Sub
+        End If
+        If Not TakeProtocolAndPort() Then Exit Sub
+        int_Runs = CInt(nmRuns.Value)
+        str_myIP_2_destination = If(CheckedAddress(), "")
+        int_proc_netio_id = 0
+        For Each label As Label In PingLabels().Concat(TxLabels()).Concat(RxLabels()).Concat({lbl_avg_ping, lbl_avg_tx, lbl_avg_rx})
+            label.Text = "-"
+        Next
+        logger.Info("Starting test run against " + txt_IP.Text.Trim())
+        btn_Start.Text = "Stop"
+        ToolStripStatusLabel2.Text = Translations.Gettranslation("Test läuft")
+        bgw_netio.RunWorkerAsync(New Object() {txt_IP.Text.Trim(), cb_Ping.Checked, cb_NetIO.Checked})
+    End Sub
+
+    ' Stops a running test between its steps, and ends netio's process.
+    Private Sub CancelRun()
+        logger.Info("Cancelling test run")
+        bgw_netio.CancelAsync()
+        Try
+            proc_netio_client?.Kill()
+        Catch ex As InvalidOperationException
+            ' netio has ended already
+        End Try
+    End Sub
+
+    ' Runs the action on the window's thread, with the progress of the run.
+    Private Sub Report(action As Action)
+        bgw_netio.ReportProgress(int_progress, action)
+    End Sub
+
+    Private Sub NextStep(int_steps As Integer, action As Action)
+        int_stepcounter += 1
+        int_progress = Math.Min(100, int_stepcounter * 100 \ int_steps)
+        Report(action)
+    End Sub
+
+    Private Sub bgw_netio_DoWork(sender As Object, e As DoWorkEventArgs) Handles bgw_netio.DoWork
+        Dim str_peer As String = CStr(e.Argument(0))
+        Dim bol_ping As Boolean = CBool(e.Argument(1))
+        Dim bol_netio As Boolean = CBool(e.Argument(2))
+        Dim int_steps As Integer = If(bol_ping, PingSizes.Length, 0) + If(bol_netio, NetioSizes.Length, 0)
+        Dim int_run As Integer = 0
+        Do
+            int_run += 1
+            int_stepcounter = 0
+            int_progress = 0
+            tx_results = New String(NetioSizes.Length - 1) {}
+            rx_results = New String(NetioSizes.Length - 1) {}
+            int_avg_ping = -1
+            If bol_ping Then
+                Dim int_sum As Integer = 0
+                int_successful_ping = 0
+                For i As Integer = 0 To PingSizes.Length - 1
+                    If bgw_netio.CancellationPending Then e.Cancel = True : Return
+                    Dim int_time As Integer = _Ping.StartPing(str_peer, PingSizes(i))
+                    If int_time >= 0 Then
+                        int_successful_ping += 1
+                        int_sum += int_time
+                    End If
+                    Dim label As Label = PingLabels()(i)
+                    NextStep(int_steps, Sub() label.Text = If(int_time >= 0, int_time.ToString(), Translations.Gettranslation("fehlgeschlagen")))
+                Next
+                If int_successful_ping > 0 Then int_avg_ping = CInt(int_sum / int_successful_ping)
+                Dim str_avg As String = If(int_avg_ping >= 0, int_avg_ping.ToString(), "-")
+                Report(Sub() lbl_avg_ping.Text = str_avg)
+            End If
+            If bgw_netio.CancellationPending Then e.Cancel = True : Return
+            If bol_netio AndAlso Not RunNetioClient(str_peer, int_steps, e) Then Return
+            StoreResult(str_peer, bol_ping, bol_netio)
+        Loop Until (int_Runs > 0 AndAlso int_run >= int_Runs) OrElse bgw_netio.CancellationPending
+    End Sub
+
+    ''' <summary>
+    ''' Runs the netio client against the peer; each Packet size line goes into tx_results and
+    ''' rx_results and onto the labels as it arrives. False when netio failed or was cancelled.
+    ''' </summary>
+    Private Function RunNetioClient(str_peer As String, int_steps As Integer, e As DoWorkEventArgs) As Boolean
+        Dim str_args As String = String.Format("{0} -p {1} -B {2}", If(str_protocol = "UDP", "-u", "-t"), str_port, str_peer)
+        logger.Info("Starting netio client: " + sNetioExe + " " + str_args)
+        Dim output As New StringBuilder()
+        Dim int_size As Integer = 0
+        Try
+            proc_netio_client = Process.Start(New ProcessStartInfo(sNetioExe, str_args) With {.UseShellExecute = False, .CreateNoWindow = True, .RedirectStandardOutput = True})
+            Dim str_line As String = proc_netio_client.StandardOutput.ReadLine()
+            While str_line IsNot Nothing
+                Dim match As Match = Regex.Match(str_line, "Packet size\s+\d+k bytes:\s+([\d.]+)\s+Byte/s Tx,\s+([\d.]+)\s+Byte/s Rx")
+                If match.Success AndAlso int_size < NetioSizes.Length Then
+                    tx_results(int_size) = match.Groups(1).Value
+                    rx_results(int_size) = match.Groups(2).Value
+                    int_size += 1
+                    NextStep(int_steps, AddressOf ShowNetioResults)
+                Else
+                    output.AppendLine(str_line)
+                End If
+                str_line = proc_netio_client.StandardOutput.ReadLine()
+            End While
+            proc_netio_client.WaitForExit()
+            If bgw_netio.CancellationPending Then
+                e.Cancel = True
+                Return False
+            End If
+            If proc_netio_client.ExitCode <> 0 OrElse int_size < NetioSizes.Length Then Throw New Exception(output.ToString().Trim())
+        Catch ex As Exception
+            logger.Error("netio failed: " + ex.Message)
+            Report(Sub() MsgBox(Translations.Gettranslation("netio ist fehlgeschlagen: {0}", ex.Message), vbOKOnly + vbCritical, CaptionBoxNames.Error_Box))
+            Return False
+        Finally
+            proc_netio_client?.Dispose()
+            proc_netio_client = Nothing
+        End Try
+        Return True
+    End Function
+
+    ' A figure of netio in Bytes/s, Nothing where it was not measured.
+    Private Shared Function Rate(str_result As String) As Double?
+        If str_result Is Nothing Then Return Nothing
+        Return Double.Parse(str_result, Globalization.CultureInfo.InvariantCulture)
+    End Function
+
+    ' The average of the figures that were measured, Nothing when there are none.
+    Private Shared Function Average(results() As String) As Double?
+        Dim measured As List(Of Double?) = results.Select(AddressOf Rate).Where(Function(r) r.HasValue).ToList()
+        If measured.Count = 0 Then Return Nothing
+        Return measured.Average()
+    End Function
+
+    ' Shows the netio figures of the last run in the unit of cb_measure.
+    Private Sub ShowNetioResults()
+        If tx_results Is Nothing Then Exit Sub
+        Dim divisor As Double = 1024 ^ Math.Max(cb_measure.SelectedIndex, 0)
+        Dim show As Func(Of Double?, String) = Function(value) If(value.HasValue, (value.Value / divisor).ToString("0.00"), "-")
+        For i As Integer = 0 To NetioSizes.Length - 1
+            TxLabels()(i).Text = show(Rate(tx_results(i)))
+            RxLabels()(i).Text = show(Rate(rx_results(i)))
+        Next
+        lbl_avg_tx.Text = show(Average(tx_results))
+        lbl_avg_rx.Text = show(Average(rx_results))
+    End Sub
+
+    Private Sub cb_measure_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cb_measure.SelectedIndexChanged
+        ShowNetioResults()
+    End Sub
+
+    Private Sub bgw_netio_ProgressChanged(sender As Object, e As ProgressChangedEventArgs) Handles bgw_netio.ProgressChanged
+        ProgressBar1.Value = e.ProgressPercentage
+        CType(e.UserState, Action).Invoke()
+    End Sub
+
+    ''' <summary>
+    ''' Stores the finished run as one row of results, in Bytes/s, and its addresses in local_ips
+    ''' and remote_ips; a test that was not run leaves its columns NULL.
+    ''' </summary>
+    Private Sub StoreResult(str_peer As String, bol_ping As Boolean, bol_netio As Boolean)
+        dat_lastrun = Date.Now
+        str_remotehost = str_peer
+        Dim columns As New List(Of String) From {"Local_Host", "Remote_Host", "Timestamp", "Protocol"}
+        Dim values As New List(Of Object) From {str_myIP_2_destination, str_peer, dat_lastrun, If(bol_netio, str_protocol, Nothing)}
+        For i As Integer = 0 To NetioSizes.Length - 1
+            columns.Add("TX_" + NetioSizes(i))
+            values.Add(Rate(tx_results(i)))
+        Next
+        For i As Integer = 0 To NetioSizes.Length - 1
+            columns.Add("RX_" + NetioSizes(i))
+            values.Add(Rate(rx_results(i)))
+        Next
+        columns.AddRange({"TX_AVG", "RX_AVG", "Ping_AVG"})
+        values.AddRange({Average(tx_results), Average(rx_results), If(bol_ping AndAlso int_avg_ping >= 0, CObj(int_avg_ping), Nothing)})
+        Using connection As New SQLite.SQLiteConnection("Data Source=" + str_dbfilename + ";")
+            connection.Open()
+            Using command As SQLite.SQLiteCommand = connection.CreateCommand()
+                command.CommandText = String.Format("INSERT INTO [results] ([{0}]) VALUES (@p{1}); SELECT last_insert_rowid();",
+                                                    String.Join("], [", columns), String.Join(", @p", Enumerable.Range(0, columns.Count)))
+                For i As Integer = 0 To values.Count - 1
+                    command.Parameters.AddWithValue("@p" & i, If(values(i), DBNull.Value))
+                Next
+                int_proc_netio_id = CInt(command.ExecuteScalar())
+                command.Parameters.Clear()
+                command.CommandText = "INSERT OR IGNORE INTO [local_ips] ([Local_IP]) VALUES (@local); INSERT OR IGNORE INTO [remote_ips] ([Remote_IP]) VALUES (@remote);"
+                command.Parameters.AddWithValue("@local", str_myIP_2_destination)
+                command.Parameters.AddWithValue("@remote", str_peer)
+                command.ExecuteNonQuery()
+            End Using
+        End Using
+        logger.Info("Stored result " & int_proc_netio_id)
+    End Sub
+
+    Private Sub bgw_netio_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs) Handles bgw_netio.RunWorkerCompleted
+        btn_Start.Text = If(bol_servermode, "Start Server", "Start")
+        ToolStripStatusLabel2.Text = Translations.Gettranslation("Bereit")
+        If e.Error IsNot Nothing Then
+            logger.Error("Test run failed: " + e.Error.Message)
+            MsgBox(Translations.Gettranslation("Der Test ist fehlgeschlagen: {0}", e.Error.Message), vbOKOnly + vbCritical, CaptionBoxNames.Error_Box)
+        End If
+        If int_proc_netio_id = 0 Then Exit Sub
+        Using dlg As New CommentResult()
+            If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            str_comment = dlg.txt_Comment.Text
+            int_rating = Array.FindIndex({dlg.rb_rate1, dlg.rb_rate2, dlg.rb_rate3, dlg.rb_rate4, dlg.rb_rate5}, Function(rb) rb.Checked) + 1
+        End Using
+        Using connection As New SQLite.SQLiteConnection("Data Source=" + str_dbfilename + ";")
+            connection.Open()
+            Using command As New SQLite.SQLiteCommand("UPDATE [results] SET [Comment] = @comment, [Rating] = @rating WHERE [ID] = @id", connection)
+                command.Parameters.AddWithValue("@comment", str_comment)
+                command.Parameters.AddWithValue("@rating", If(int_rating > 0, CObj(int_rating), DBNull.Value))
+                command.Parameters.AddWithValue("@id", int_proc_netio_id)
+                command.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    Private Sub ErgebnisseSpeichernToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ErgebnisseSpeichernToolStripMenuItem.Click
+        If dat_lastrun = Nothing Then
+            MsgBox(Translations.Gettranslation("Noch keine Ergebnisse zum Speichern."), vbOKOnly + vbInformation, CaptionBoxNames.Info_Box)
+            Exit Sub
+        End If
+        SaveFileDialog1.Filter = "Text (*.txt)|*.txt"
+        SaveFileDialog1.FileName = "Speedometer-results.txt"
+        If SaveFileDialog1.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        Dim lines As New List(Of String) From {
+            "Time: " + dat_lastrun.ToString(),
+            "Local host: " + str_myIP_2_destination,
+            "Remote host: " + str_remotehost,
+            "Protocol: " + str_protocol + ", port " + str_port,
+            "Ping [ms]:"}
+        For i As Integer = 0 To PingSizes.Length - 1
+            lines.Add(String.Format("  {0}b: {1}", PingSizes(i), PingLabels()(i).Text))
+        Next
+        lines.Add("  Average: " + lbl_avg_ping.Text)
+        lines.Add("NetIO [" + cb_measure.Text + "]:")
+        For i As Integer = 0 To NetioSizes.Length - 1
+            lines.Add(String.Format("  {0}: TX {1}, RX {2}", NetioSizes(i), TxLabels()(i).Text, RxLabels()(i).Text))
+        Next
+        lines.Add(String.Format("  Average: TX {0}, RX {1}", lbl_avg_tx.Text, lbl_avg_rx.Text))
+        IO.File.WriteAllLines(SaveFileDialog1.FileName, lines)
+        logger.Info("Results saved to " + SaveFileDialog1.FileName)
+    End Sub
+
+    Private Sub LetzteErgebnissevergleichenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LetzteErgebnissevergleichenToolStripMenuItem.Click
+        ' ShowResults disposes itself on closing, so each opening needs a new one.
+        Dim results As New ShowResults()
+        results.Show(Me)
     End Sub
 
 #End Region

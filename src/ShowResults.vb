@@ -56,7 +56,6 @@ Public Class ShowResults
         End If
         Dim sqlBuilder As SQLite.SQLiteCommandBuilder = New SQLiteCommandBuilder(myDataAdapter)
         Dim table As New DataTable            ' Create table to hold data (Table stores the rows of information, but not the table structure.)
-        DataGridView1.DataSource = BindingSource1       ' connect Gridview to BindingSource
 
         Try
             myDataAdapter.Fill(table)                   ' attempt to Fill the Adapter with the table
@@ -67,6 +66,8 @@ Public Class ShowResults
 
         ' The CSV export casts this DataSource back to DataTable, so it must stay a DataTable.
         BindingSource1.DataSource = table
+        ' Bound once the BindingSource holds the table, so that the grid makes its columns from it.
+        DataGridView1.DataSource = BindingSource1       ' connect Gridview to BindingSource
     End Sub
 
     ''' <summary>

@@ -16,7 +16,14 @@ Module Translations
         {"Server-Modus", "Server mode"},
         {"Server läuft ({0} {1})", "Server running ({0} {1})"},
         {"Der Port muss eine ganze Zahl von 1 bis 65535 sein.", "The port must be a whole number from 1 to 65535."},
-        {"netio konnte nicht gestartet werden ({0}): {1}", "netio could not be started ({0}): {1}"}
+        {"netio konnte nicht gestartet werden ({0}): {1}", "netio could not be started ({0}): {1}"},
+        {"Bitte die IP-Adresse des Gegenübers eingeben.", "Please enter the IP address of the peer."},
+        {"Bitte mindestens einen Test (Ping oder NetIO) auswählen.", "Please choose at least one test (Ping or NetIO)."},
+        {"Test läuft", "Test running"},
+        {"fehlgeschlagen", "failed"},
+        {"netio ist fehlgeschlagen: {0}", "netio failed: {0}"},
+        {"Der Test ist fehlgeschlagen: {0}", "The test failed: {0}"},
+        {"Noch keine Ergebnisse zum Speichern.", "There are no results to save yet."}
     }
 
     ''' <summary>

@@ -11,6 +11,7 @@ Imports System.Threading
 Friend Module Ui
     Private ReadOnly work As New BlockingCollection(Of Action)()
     Private mainWindow As Speedometer.Form1
+    Private ReadOnly answers As New List(Of System.Windows.Forms.Timer)()
 
     Friend ReadOnly Root As String = Path.Combine(Path.GetTempPath(), "speedometer-tests-" + Guid.NewGuid().ToString("N"))
     Friend ReadOnly IniFile As String = Path.Combine(Root, "config", "Speedometer", "Speedometer.ini")
@@ -41,6 +42,9 @@ Friend Module Ui
                          Catch ex As Exception
                              failure = ExceptionDispatchInfo.Capture(ex)
                          Finally
+                             ' An answer that found no window must not answer the next test's.
+                             answers.ForEach(Sub(timer) timer.Dispose())
+                             answers.Clear()
                              done.Set()
                          End Try
                      End Sub)
@@ -96,6 +100,7 @@ Friend Module Ui
                                    timer.Stop()
                                    answer(found)
                                End Sub
+        answers.Add(timer)
         timer.Start()
     End Sub
 
