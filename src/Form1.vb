@@ -546,4 +546,137 @@ Partial Public Class Form1
 
 #End Region
 
+#Region "Menus: log, exit, firewall, service, NIC information, help"
+
+    ''' <summary>
+    ''' Opens a document or a link with the system's opener; a failure is logged and shown with the
+    ''' file or link it was to open.
+    ''' </summary>
+    Private Sub OpenDocument(str_path As String)
+        logger.Info("Opening " + str_path)
+        Try
+            Process.Start(str_path)
+        Catch ex As Exception
+            logger.Warn("Error opening " + str_path + ": " + ex.Message)
+            MsgBox(Translations.Gettranslation("{0} konnte nicht geöffnet werden. Fehler: {1}", str_path, ex.Message), vbOKOnly + vbCritical, CaptionBoxNames.Error_Box)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs one of Windows' tools from windir\system32 with administrator rights, as
+    ''' ServiceControl does; success goes to the status label, a non-zero exit code is shown as an
+    ''' error. Returns the exit code, -1 when the tool could not be started.
+    ''' </summary>
+    Private Function RunWindowsTool(str_tool As String, str_args As String, str_success As String) As Integer
+        If (WindowsSecurity.IsAdmin = False) Then
+            WindowsSecurity._elevate()
+        End If
+        Dim str_file As String = IO.Path.Combine(Environment.GetEnvironmentVariable("windir"), "system32", str_tool)
+        logger.Info("Running " + str_file + " " + str_args)
+        Try
+            Using objProcess As Process = Process.Start(New ProcessStartInfo(str_file, str_args) With {.UseShellExecute = False, .CreateNoWindow = True, .RedirectStandardOutput = True})
+                Dim str_output As String = objProcess.StandardOutput.ReadToEnd().Trim()
+                objProcess.WaitForExit()
+                If objProcess.ExitCode = 0 Then
+                    ToolStripStatusLabel2.Text = str_success
+                Else
+                    logger.Warn(str_tool + " failed with exit code " & objProcess.ExitCode & ": " + str_output)
+                    MsgBox(Translations.Gettranslation("{0} ist fehlgeschlagen. Fehlercode: {1}", str_tool, objProcess.ExitCode) + vbNewLine + str_output, vbOKOnly + vbCritical, CaptionBoxNames.Error_Box)
+                End If
+                Return objProcess.ExitCode
+            End Using
+        Catch ex As Exception
+            logger.Warn("Error starting " + str_file + ": " + ex.Message)
+            MsgBox(Translations.Gettranslation("{0} konnte nicht gestartet werden. Fehler: {1}", str_file, ex.Message), vbOKOnly + vbCritical, CaptionBoxNames.Error_Box)
+            Return -1
+        End Try
+    End Function
+
+    ' The command line of the netio service, from the current protocol and port.
+    Private Function ServiceBinPath() As String
+        If Not TakeProtocolAndPort() Then Return Nothing
+        Return String.Format("binPath= ""{0} -s {1} -p {2}""", sNetioExe, If(str_protocol = "UDP", "-u", "-t"), str_port)
+    End Function
+
+    Private Sub LogdateiAnzeigenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles LogdateiAnzeigenToolStripMenuItem.Click
+        OpenDocument(str_logfile)
+    End Sub
+
+    Private Sub BeendenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BeendenToolStripMenuItem.Click
+        Close()
+    End Sub
+
+    Private Sub FirewallAusnahmeregelFürICMPv4PingAnlegenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FirewallAusnahmeregelFürICMPv4PingAnlegenToolStripMenuItem.Click
+        RunWindowsTool("netsh.exe", "advfirewall firewall add rule name=""Speedometer ICMPv4 echo"" dir=in action=allow protocol=icmpv4:8,any", Translations.Gettranslation("Firewall-Regel für Ping angelegt"))
+    End Sub
+
+    Private Sub FirewallAusnahmeregelFürnetioexeAnlegenToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles FirewallAusnahmeregelFürnetioexeAnlegenToolStripMenuItem1.Click
+        RunWindowsTool("netsh.exe", String.Format("advfirewall firewall add rule name=""Speedometer netio"" dir=in action=allow program=""{0}"" enable=yes", sNetioExe), Translations.Gettranslation("Firewall-Regel für netio angelegt"))
+    End Sub
+
+    Private Sub AlsDienstinstallierenToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles AlsDienstinstallierenToolStripMenuItem1.Click
+        Dim str_binpath As String = ServiceBinPath()
+        If str_binpath Is Nothing Then Exit Sub
+        RunWindowsTool("sc.exe", "create NetIO-server " + str_binpath + " start= auto", Translations.Gettranslation("Dienst 'NetIO-server' installiert"))
+    End Sub
+
+    Private Sub ServerDienstkonfigurierenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ServerDienstkonfigurierenToolStripMenuItem.Click
+        Dim str_binpath As String = ServiceBinPath()
+        If str_binpath Is Nothing Then Exit Sub
+        RunWindowsTool("sc.exe", "config NetIO-server " + str_binpath, Translations.Gettranslation("Dienst 'NetIO-server' konfiguriert"))
+    End Sub
+
+    Private Sub DienstdeinstallierenToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles DienstdeinstallierenToolStripMenuItem1.Click
+        RunWindowsTool("sc.exe", "delete NetIO-server", Translations.Gettranslation("Dienst 'NetIO-server' deinstalliert"))
+    End Sub
+
+    Private Sub NetIODienststartenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NetIODienststartenToolStripMenuItem.Click
+        If ServiceControl._controlservice("NetIO-server", True) = 0 Then ToolStripStatusLabel2.Text = Translations.Gettranslation("Dienst 'NetIO-server' gestartet")
+    End Sub
+
+    Private Sub NetIODienstBeendenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NetIODienstBeendenToolStripMenuItem.Click
+        If ServiceControl._controlservice("NetIO-server", False) = 0 Then ToolStripStatusLabel2.Text = Translations.Gettranslation("Dienst 'NetIO-server' beendet")
+    End Sub
+
+    Private Sub NICInformationToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NICInformationToolStripMenuItem.Click
+        Dim lines As New List(Of String)
+        For Each nic As Net.NetworkInformation.NetworkInterface In Net.NetworkInformation.NetworkInterface.GetAllNetworkInterfaces()
+            If nic.OperationalStatus = Net.NetworkInformation.OperationalStatus.Up Then
+                lines.Add(String.Format("{0} ({1}): MAC {2}, {3} MBit/s", nic.Name, nic.Description,
+                                        String.Join("-", nic.GetPhysicalAddress().GetAddressBytes().Select(Function(b) b.ToString("X2"))), nic.Speed \ 1000000))
+            End If
+        Next
+        MsgBox(String.Join(vbNewLine, lines), vbOKOnly + vbInformation, CaptionBoxNames.Info_Box)
+    End Sub
+
+    Private Sub ÜberNetIOGUIToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ÜberNetIOGUIToolStripMenuItem.Click
+        MsgBox("Speedometer " + str_version + vbNewLine + vbNewLine + Translations.Gettranslation("Misst Ping-Zeiten und den Durchsatz mit netio zu einem Gegenüber und speichert die Ergebnisse."), vbOKOnly + vbInformation, CaptionBoxNames.Info_Box)
+    End Sub
+
+    Private Sub NetIOGUIToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NetIOGUIToolStripMenuItem.Click
+        OpenDocument(IO.Path.Combine(str_mydir, "docs", "License.txt"))
+    End Sub
+
+    Private Sub NetioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NetioToolStripMenuItem.Click
+        OpenDocument(IO.Path.Combine(str_mydir, "docs", "License_netio.txt"))
+    End Sub
+
+    Private Sub EnglishToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EnglishToolStripMenuItem.Click
+        OpenDocument(IO.Path.Combine(str_mydir, "docs", "Manual_en.txt"))
+    End Sub
+
+    Private Sub GermanToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GermanToolStripMenuItem.Click
+        OpenDocument(IO.Path.Combine(str_mydir, "docs", "Manual_de.txt"))
+    End Sub
+
+    Private Sub WasIstNeuTextdateiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WasIstNeuTextdateiToolStripMenuItem.Click
+        OpenDocument(IO.Path.Combine(str_mydir, "docs", "Changelog.txt"))
+    End Sub
+
+    Private Sub PaypalöffnetInternetLinkToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PaypalöffnetInternetLinkToolStripMenuItem.Click
+        OpenDocument("https://www.paypal.com/")
+    End Sub
+
+#End Region
+
 End Class

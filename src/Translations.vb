@@ -23,7 +23,18 @@ Module Translations
         {"fehlgeschlagen", "failed"},
         {"netio ist fehlgeschlagen: {0}", "netio failed: {0}"},
         {"Der Test ist fehlgeschlagen: {0}", "The test failed: {0}"},
-        {"Noch keine Ergebnisse zum Speichern.", "There are no results to save yet."}
+        {"Noch keine Ergebnisse zum Speichern.", "There are no results to save yet."},
+        {"{0} konnte nicht geöffnet werden. Fehler: {1}", "{0} could not be opened. Error: {1}"},
+        {"{0} ist fehlgeschlagen. Fehlercode: {1}", "{0} failed. Error code: {1}"},
+        {"{0} konnte nicht gestartet werden. Fehler: {1}", "{0} could not be started. Error: {1}"},
+        {"Firewall-Regel für Ping angelegt", "Firewall rule for ping added"},
+        {"Firewall-Regel für netio angelegt", "Firewall rule for netio added"},
+        {"Dienst 'NetIO-server' installiert", "Service 'NetIO-server' installed"},
+        {"Dienst 'NetIO-server' konfiguriert", "Service 'NetIO-server' configured"},
+        {"Dienst 'NetIO-server' deinstalliert", "Service 'NetIO-server' uninstalled"},
+        {"Dienst 'NetIO-server' gestartet", "Service 'NetIO-server' started"},
+        {"Dienst 'NetIO-server' beendet", "Service 'NetIO-server' stopped"},
+        {"Misst Ping-Zeiten und den Durchsatz mit netio zu einem Gegenüber und speichert die Ergebnisse.", "Measures ping times and the throughput with netio to a peer and stores the results."}
     }
 
     ''' <summary>
