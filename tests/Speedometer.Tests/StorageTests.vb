@@ -33,7 +33,8 @@ Public Class StorageTests
         table.Rows.Add("127.0.0.1", 42.0, DBNull.Value)
         Dim str_file As String = Path.GetTempFileName()
 
-        exportdata.WriteDataTable(str_file, table, ";"c)
+        ' exportdata reads Form1's default instance, so it runs where the program's window lives.
+        Ui.Run(Sub(form) exportdata.WriteDataTable(str_file, table, ";"c))
 
         Assert.Equal(New String() {"Local_Host;TX_1k;Comment", "127.0.0.1;42;"}, File.ReadAllLines(str_file))
     End Sub

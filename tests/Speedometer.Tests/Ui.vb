@@ -6,7 +6,9 @@ Imports System.Threading
 
 ''' <summary>
 ''' Runs the tests' window code on one thread, as the program runs its own, and starts the
-''' program's main window there once, on a prepared ini file in a data folder of its own.
+''' program's main window there once, on a prepared ini file in a data folder of its own. Mono
+''' hands every window's events to the thread that made the process's first control, so all test
+''' code that touches the program's forms runs here.
 ''' </summary>
 Friend Module Ui
     Private ReadOnly work As New BlockingCollection(Of Action)()
