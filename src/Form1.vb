@@ -653,24 +653,12 @@ Partial Public Class Form1
         MsgBox("Speedometer " + str_version + vbNewLine + vbNewLine + Translations.Gettranslation("Misst Ping-Zeiten und den Durchsatz mit netio zu einem Gegenüber und speichert die Ergebnisse."), vbOKOnly + vbInformation, CaptionBoxNames.Info_Box)
     End Sub
 
-    Private Sub NetIOGUIToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NetIOGUIToolStripMenuItem.Click
-        OpenDocument(IO.Path.Combine(str_mydir, "docs", "License.txt"))
-    End Sub
-
-    Private Sub NetioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NetioToolStripMenuItem.Click
-        OpenDocument(IO.Path.Combine(str_mydir, "docs", "License_netio.txt"))
-    End Sub
-
-    Private Sub EnglishToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EnglishToolStripMenuItem.Click
-        OpenDocument(IO.Path.Combine(str_mydir, "docs", "Manual_en.txt"))
-    End Sub
-
-    Private Sub GermanToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GermanToolStripMenuItem.Click
-        OpenDocument(IO.Path.Combine(str_mydir, "docs", "Manual_de.txt"))
-    End Sub
-
-    Private Sub WasIstNeuTextdateiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles WasIstNeuTextdateiToolStripMenuItem.Click
-        OpenDocument(IO.Path.Combine(str_mydir, "docs", "Changelog.txt"))
+    ' Help > Licenses, Manual and What's new open the documents shipped in docs beside the program.
+    Private Sub HelpDocument_Click(sender As Object, e As EventArgs) Handles NetIOGUIToolStripMenuItem.Click, NetioToolStripMenuItem.Click, EnglishToolStripMenuItem.Click, GermanToolStripMenuItem.Click, WasIstNeuTextdateiToolStripMenuItem.Click
+        Dim documents As New Dictionary(Of Object, String) From {
+            {NetIOGUIToolStripMenuItem, "License.txt"}, {NetioToolStripMenuItem, "License_netio.txt"},
+            {EnglishToolStripMenuItem, "Manual_en.txt"}, {GermanToolStripMenuItem, "Manual_de.txt"}, {WasIstNeuTextdateiToolStripMenuItem, "Changelog.txt"}}
+        OpenDocument(IO.Path.Combine(str_mydir, "docs", documents(sender)))
     End Sub
 
     Private Sub PaypalöffnetInternetLinkToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PaypalöffnetInternetLinkToolStripMenuItem.Click
