@@ -124,11 +124,15 @@ Partial Public Class Form1
         If ParseCommandline.cmd_IsSet("/client") Then SwitchMode(False)
         Dim str_host As String = ParseCommandline.cmd_ReturnValue("host")
         If str_host IsNot Nothing Then txt_IP.Text = str_host
-        If bol_servermode AndAlso Ini("autostart", "False").Equals("True", StringComparison.OrdinalIgnoreCase) Then StartServer()
+        If bol_servermode AndAlso AutostartSet() Then StartServer()
     End Sub
 
     Private Function Ini(str_key As String, str_default As String) As String
         Return IniFile.ReadValue(str_inifile, "Settings", str_key, str_default)
+    End Function
+
+    Private Function AutostartSet() As Boolean
+        Return Ini("autostart", "False").Equals("True", StringComparison.OrdinalIgnoreCase)
     End Function
 
     ''' <summary>
@@ -148,7 +152,7 @@ Partial Public Class Form1
     Private Sub EinstellungenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EinstellungenToolStripMenuItem.Click
         Using dlg As New Settings()
             dlg.txt_dbfile.Text = str_dbfilename
-            dlg.chb_Autostart.Checked = Ini("autostart", "False").Equals("True", StringComparison.OrdinalIgnoreCase)
+            dlg.chb_Autostart.Checked = AutostartSet()
             dlg.txt_Port.Text = txt_port.Text
             dlg.rb_tcp.Checked = rb_TCP.Checked
             dlg.rb_udp.Checked = rb_UDP.Checked
