@@ -80,10 +80,7 @@ Public Class ClientRunTests
         Ui.Run(Sub(form)
                    form.rb_Client.PerformClick()
                    form.txt_IP.Text = ""
-                   Dim message As Text.StringBuilder = Ui.CloseMessageBox()
-                   form.btn_Start.PerformClick()
-                   Ui.WaitUntil(Function() message.Length > 0)
-                   Assert.Contains("IP", message.ToString())
+                   Assert.Contains("IP", Ui.MessageAfter(AddressOf form.btn_Start.PerformClick))
                    Assert.False(form.bgw_netio.IsBusy)
                    Assert.Equal("Start", form.btn_Start.Text)
                End Sub)

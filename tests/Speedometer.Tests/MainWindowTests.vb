@@ -54,10 +54,7 @@ Public Class MainWindowTests
         Ui.Run(Sub(form)
                    form.rb_Server.PerformClick()
                    form.txt_port.Text = "abc"
-                   Dim message As Text.StringBuilder = Ui.CloseMessageBox()
-                   form.btn_Start.PerformClick()
-                   Ui.WaitUntil(Function() message.Length > 0)
-                   Assert.Contains("65535", message.ToString())
+                   Assert.Contains("65535", Ui.MessageAfter(AddressOf form.btn_Start.PerformClick))
                    Assert.Equal("Start Server", form.btn_Start.Text)
                End Sub)
     End Sub

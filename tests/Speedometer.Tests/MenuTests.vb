@@ -45,9 +45,7 @@ Public Class MenuTests
     <Fact>
     Public Sub StartingAServiceThatIsNotInstalledReportsTheErrorCode()
         Ui.Run(Sub(form)
-                   Dim message As Text.StringBuilder = Ui.CloseMessageBox()
-                   form.NetIODienststartenToolStripMenuItem.PerformClick()
-                   Assert.Contains("Error code: 2", message.ToString())
+                   Assert.Contains("Error code: 2", Ui.MessageAfter(AddressOf form.NetIODienststartenToolStripMenuItem.PerformClick))
                End Sub)
     End Sub
 
@@ -62,9 +60,7 @@ Public Class MenuTests
                        {form.WasIstNeuTextdateiToolStripMenuItem, Path.Combine(Output, "docs", "Changelog.txt")},
                        {form.LogdateiAnzeigenToolStripMenuItem, Path.Combine(Ui.Root, "config", "Speedometer", "Speedometer.log")}}
                    For Each document As KeyValuePair(Of ToolStripMenuItem, String) In documents
-                       Dim message As Text.StringBuilder = Ui.CloseMessageBox()
-                       document.Key.PerformClick()
-                       Assert.StartsWith(document.Value + " could not be opened.", message.ToString())
+                       Assert.StartsWith(document.Value + " could not be opened.", Ui.MessageAfter(AddressOf document.Key.PerformClick))
                        Assert.True(File.Exists(document.Value), document.Value)
                    Next
                End Sub)

@@ -106,15 +106,16 @@ Friend Module Ui
         timer.Start()
     End Sub
 
-    ' Closes the next message box, and returns a box that holds its text once it closed.
-    Function CloseMessageBox() As Text.StringBuilder
+    ' Runs the click, closes the message box that it opens, and returns the box's text.
+    Function MessageAfter(click As Action) As String
         Dim text As New Text.StringBuilder()
         Answer(Function(f) f.GetType().Name = "MessageBoxForm",
                Sub(f)
                    text.Append(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
                    f.Close()
                End Sub)
-        Return text
+        click()
+        Return text.ToString()
     End Function
 
     Function FreePort() As Integer
