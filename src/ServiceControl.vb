@@ -30,6 +30,8 @@ Module ServiceControl
             Dim w_text As String
             w_text = Translations.Gettranslation("Starten oder Beenden des Dienstes 'NetIO-server' fehlgeschlagen. Fehler: {0}", ex.Message)
             MsgBox(w_text, vbOKOnly + vbCritical, CaptionBoxNames.Error_Box)
+            ' net.exe did not run, so there is no exit code to wait for.
+            Return -1
         End Try
 
 
@@ -41,7 +43,9 @@ Module ServiceControl
             MsgBox(w_text, vbOKOnly + vbCritical, CaptionBoxNames.Error_Box)
         End If
         ' net.exe's exit code; 0 means the start or stop succeeded.
-        Return (objProcess.ExitCode)
+        Dim int_exitcode As Integer = objProcess.ExitCode
+        objProcess.Dispose()
+        Return (int_exitcode)
     End Function
 
 End Module

@@ -63,6 +63,8 @@ Public Class ShowResults
             MsgBox("An error occurred binding database to datagrid.", MsgBoxStyle.Exclamation)
             logger.Error("error binding database to datagrid: " + ex.Message)
         End Try
+        myDataAdapter.Dispose()
+        myConnection.Dispose()
 
         ' The CSV export casts this DataSource back to DataTable, so it must stay a DataTable.
         BindingSource1.DataSource = table
@@ -87,6 +89,9 @@ Public Class ShowResults
         While result.Read()
             cb_LocalIPs.Items.Add(String.Format(result(0)))
         End While
+        result.Close()
+        myCommand.Dispose()
+        myConnection.Dispose()
 
     End Sub
 
@@ -103,6 +108,9 @@ Public Class ShowResults
         While result.Read()
             cb_RemoteIPs.Items.Add(String.Format(result(0)))
         End While
+        result.Close()
+        myCommand.Dispose()
+        myConnection.Dispose()
 
     End Sub
 

@@ -43,6 +43,7 @@ Public Class TraceRoute
             MsgBox(ex.Message & ":" & vbNewLine & If(ex.InnerException IsNot Nothing, ex.InnerException.Message, ""), MsgBoxStyle.Exclamation)
         End Try
 
+        pinger.Dispose()
         Return result
     End Function
 End Class

@@ -279,16 +279,20 @@ Public Class UserAccessRights
         End Get
         Set(ByVal value As String)
             pFileInfo = New FileInfo(value)
+            ResetRights()
             InitializeRights()
         End Set
     End Property
 #End Region
 
     Private Function Contains(ByVal right As String, ByVal rule As FileSystemAccessRule) As Boolean
-        ' Composite rights such as Read or Modify count only when the rule holds every one of
-        ' their bits. For example, a rule granting FullControl contains Read, while a rule
-        ' granting only ReadData does not.
+        ' Composite rights such as Read or Modify are allowed only when the rule holds every one of
+        ' their bits, and denied when it holds any of them. For example, a rule granting
+        ' FullControl contains Read, while a rule granting only ReadData does not; a rule denying
+        ' WriteData denies Write. A rule meant only for child objects holds nothing for this path.
         Dim ruleRight As FileSystemRights = CType([Enum].Parse(GetType(FileSystemRights), right), FileSystemRights)
+        If (rule.PropagationFlags And PropagationFlags.InheritOnly) = PropagationFlags.InheritOnly Then Return False
+        If AccessControlType.Deny = rule.AccessControlType Then Return (ruleRight And rule.FileSystemRights) <> 0
         Return ruleRight = (ruleRight And rule.FileSystemRights)
     End Function
 
@@ -325,8 +329,8 @@ Public Class UserAccessRights
     End Function
 
     ''' <summary>
-    ''' Flags are only ever set to True here. ResetRights, called only for an empty path, is the
-    ''' sole place that clears them. With no user SID every right stays False.
+    ''' Flags are only ever set to True here. ResetRights clears them, for an empty path here and
+    ''' before a new Path is read. With no user SID every right stays False.
     ''' </summary>
     Private Sub InitializeRights()
         If pUser.User IsNot Nothing Then

@@ -74,6 +74,7 @@ Module database
             End Try
 
             command.Dispose()
+            connection.Dispose()
 
         Catch ex As Exception
             logger.Fatal(ex.Message)

@@ -45,6 +45,14 @@ Public Class ClientRunTests
         Return table
     End Function
 
+    ' Counts this process's open file handles on the file, as Linux lists them.
+    Private Shared Function OpenHandles(str_file As String) As Integer
+        Dim info As New ProcessStartInfo("find", "/proc/" + Process.GetCurrentProcess().Id.ToString() + "/fd -lname " + str_file) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Using find As Process = Process.Start(info)
+            Return find.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+        End Using
+    End Function
+
     <Fact>
     Public Sub TcpRunWithBothTestsFillsTheLabelsAndStoresTheCommentedRow()
         Ui.Run(Sub(form)
@@ -97,6 +105,7 @@ Public Class ClientRunTests
                    End Using
                    form.rb_Client.PerformClick()
                    form.txt_IP.Text = "remote-b"
+                   Dim int_handles As Integer = OpenHandles(form.str_dbfilename)
                    form.LetzteErgebnissevergleichenToolStripMenuItem.PerformClick()
                    Dim results As ShowResults = Application.OpenForms.OfType(Of ShowResults)().Single()
                    Application.DoEvents()
@@ -110,6 +119,7 @@ Public Class ClientRunTests
                    results.btn_RemoteHostfilter.PerformClick()
                    Assert.Equal({"local-a", "local-b"}, shown("Local_Host"))
                    results.Close()
+                   Assert.Equal(int_handles, OpenHandles(form.str_dbfilename))
                End Sub)
     End Sub
 

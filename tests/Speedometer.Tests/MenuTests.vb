@@ -43,9 +43,16 @@ Public Class MenuTests
     End Sub
 
     <Fact>
-    Public Sub StartingAServiceThatIsNotInstalledReportsTheErrorCode()
+    Public Sub StartingAServiceThatIsNotInstalledOrWithoutNetExeReportsTheError()
         Ui.Run(Sub(form)
                    Assert.Contains("Error code: 2", Ui.MessageAfter(AddressOf form.NetIODienststartenToolStripMenuItem.PerformClick))
+                   Dim str_windir As String = Environment.GetEnvironmentVariable("windir")
+                   Try
+                       Environment.SetEnvironmentVariable("windir", Ui.Root)
+                       Assert.Contains("failed. Error: ", Ui.MessageAfter(AddressOf form.NetIODienststartenToolStripMenuItem.PerformClick))
+                   Finally
+                       Environment.SetEnvironmentVariable("windir", str_windir)
+                   End Try
                End Sub)
     End Sub
 

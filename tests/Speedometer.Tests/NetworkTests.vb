@@ -11,8 +11,13 @@ Public Class NetworkTests
     End Sub
 
     <Fact>
-    Public Sub PingToLoopbackAnswers()
+    Public Sub PingToLoopbackAnswersAndToAnUnknownHostFails()
         Assert.True(_Ping.StartPing("127.0.0.1") >= 0)
+        Ui.Run(Sub(form)
+                   Dim int_time As Integer = 0
+                   Ui.MessageAfter(Sub() int_time = _Ping.StartPing("unknown-host.invalid"))
+                   Assert.Equal(-1, int_time)
+               End Sub)
     End Sub
 
 End Class

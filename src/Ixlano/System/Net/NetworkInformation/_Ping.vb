@@ -39,18 +39,18 @@ Public Class _Ping
                     logger.Debug("Time to live: {0}", Reply.Options.Ttl)
                     logger.Debug("Don't fragment: {0}", Reply.Options.DontFragment)
                     logger.Debug("Buffer size: {0}", Reply.Buffer.Length)
-                    If Reply.RoundtripTime >= 0 Then
+                    If Reply.RoundtripTime >= 0 AndAlso succesful_pings >= 0 Then
                         succesful_pings = CInt(succesful_pings + Reply.RoundtripTime)
                     End If
                 Else
-                    ' -1 marks a failure and, while the total stays negative, skips the averaging
-                    ' below.
+                    ' -1 marks a failure; the total then stays negative, so a later reply does not
+                    ' hide it, and the averaging below is skipped.
                     succesful_pings = -1 'for a failed ping
                 End If
             Catch ex As Exception
-                ' An exception ends the loop, but the sum is still divided by all planned
-                ' attempts.
+                ' An exception ends the loop and counts as a failed ping.
                 MsgBox(ex.Message + ":" + vbNewLine + ex.InnerException?.Message, vbOKOnly + vbExclamation)
+                succesful_pings = -1
                 Exit For
             End Try
         Next
@@ -61,6 +61,7 @@ Public Class _Ping
             succesful_pings = CInt(succesful_pings / (int_retries + 1))
         End If
 
+        Pinger.Dispose()
         Return succesful_pings
     End Function
 
