@@ -1,7 +1,4 @@
 Imports System.Net.NetworkInformation
-Imports System.Windows.Forms
-Imports System.Net.Sockets
-Imports Microsoft.VisualBasic.CompilerServices
 
 
 Namespace Ixlano.System.Net.NetworkInformation
@@ -14,7 +11,7 @@ Public Class _Ping
         Dim logger As NLog.Logger = NLog.LogManager.GetLogger("Ping")
         Dim Pinger As New Ping
         Dim Options As New PingOptions
-        Dim succesful_pings As Integer = 0
+        Dim roundtrip_time As Integer = 0
         logger.Info("Starting ping to " + str_destination)
         ' Packets are never fragmented, so a payload larger than the path allows comes back as a
         ' failed reply.
@@ -39,30 +36,30 @@ Public Class _Ping
                     logger.Debug("Time to live: {0}", Reply.Options.Ttl)
                     logger.Debug("Don't fragment: {0}", Reply.Options.DontFragment)
                     logger.Debug("Buffer size: {0}", Reply.Buffer.Length)
-                    If Reply.RoundtripTime >= 0 AndAlso succesful_pings >= 0 Then
-                        succesful_pings = CInt(succesful_pings + Reply.RoundtripTime)
+                    If Reply.RoundtripTime >= 0 AndAlso roundtrip_time >= 0 Then
+                        roundtrip_time = CInt(roundtrip_time + Reply.RoundtripTime)
                     End If
                 Else
                     ' -1 marks a failure; the total then stays negative, so a later reply does not
                     ' hide it, and the averaging below is skipped.
-                    succesful_pings = -1 'for a failed ping
+                    roundtrip_time = -1 'for a failed ping
                 End If
             Catch ex As Exception
                 ' An exception ends the loop and counts as a failed ping.
                 MsgBox(ex.Message + ":" + vbNewLine + ex.InnerException?.Message, vbOKOnly + vbExclamation)
-                succesful_pings = -1
+                roundtrip_time = -1
                 Exit For
             End Try
         Next
 
-        If succesful_pings >= 0 AndAlso int_retries >= 0 Then
+        If roundtrip_time >= 0 AndAlso int_retries >= 0 Then
             ' Average over all attempts, e.g. 10 and 20 ms with int_retries 1 gives 30 / 2 = 15.
             ' CInt rounds halves to even, so 12.5 becomes 12.
-            succesful_pings = CInt(succesful_pings / (int_retries + 1))
+            roundtrip_time = CInt(roundtrip_time / (int_retries + 1))
         End If
 
         Pinger.Dispose()
-        Return succesful_pings
+        Return roundtrip_time
     End Function
 
 
