@@ -46,7 +46,7 @@ Public Class ShowResults
     Private Sub loadresults(SQLcommand As String, Optional hostFilter As String = Nothing)
         logger.Debug("Displaying results for: " + SQLcommand)
         Dim myConnection As SQLite.SQLiteConnection = New SQLiteConnection()                   ' create Connection
-        myConnection.ConnectionString = ("Data Source=" + Form1.str_dbfilename + ";")   ' Connection string
+        myConnection.ConnectionString = "Data Source=" + Form1.str_dbfilename + ";"   ' Connection string
         myConnection.Open()
         Dim myDataAdapter As SQLite.SQLiteDataAdapter = New SQLite.SQLiteDataAdapter(SQLcommand, myConnection)
         ' An empty combo box text is not Nothing, so it is still bound and matches only rows whose
@@ -78,16 +78,16 @@ Public Class ShowResults
     ''' </summary>
     Private Sub get_Local_IPs()
         Dim myConnection As New SQLiteConnection
-        myConnection.ConnectionString = ("Data Source=" + Form1.str_dbfilename + ";")
+        myConnection.ConnectionString = "Data Source=" + Form1.str_dbfilename + ";"
         myConnection.Open()
         Dim myCommand As SQLiteCommand = myConnection.CreateCommand
-        myCommand.CommandText = String.Format("SELECT * FROM 'local_ips'")
+        myCommand.CommandText = "SELECT * FROM 'local_ips'"
         logger.Debug("Getting Local IPs SQLcommand: " + myCommand.CommandText)
 
         Dim result As SQLiteDataReader = myCommand.ExecuteReader()
 
         While result.Read()
-            cb_LocalIPs.Items.Add(String.Format(result(0)))
+            cb_LocalIPs.Items.Add(result(0))
         End While
         result.Close()
         myCommand.Dispose()
@@ -97,16 +97,16 @@ Public Class ShowResults
 
     Private Sub get_Remote_IPs()
         Dim myConnection As New SQLiteConnection
-        myConnection.ConnectionString = ("Data Source=" + Form1.str_dbfilename + ";")
+        myConnection.ConnectionString = "Data Source=" + Form1.str_dbfilename + ";"
         myConnection.Open()
         Dim myCommand As SQLiteCommand = myConnection.CreateCommand
-        myCommand.CommandText = String.Format("SELECT * FROM 'remote_ips'")
+        myCommand.CommandText = "SELECT * FROM 'remote_ips'"
         logger.Debug("Getting Remote IPs SQLcommand: " + myCommand.CommandText)
 
         Dim result As SQLiteDataReader = myCommand.ExecuteReader()
 
         While result.Read()
-            cb_RemoteIPs.Items.Add(String.Format(result(0)))
+            cb_RemoteIPs.Items.Add(result(0))
         End While
         result.Close()
         myCommand.Dispose()

@@ -34,8 +34,7 @@ Public Class TraceRoute
             ElseIf reply.Status = IPStatus.TtlExpired Then
                 ' TtlExpired means we've found an IP address in route to the destination but have not reached the final destination yet
                 result.Add(reply.Address)
-                Dim tempResult = GetTraceRoute(hostNameOrAddress, ttl + 1)
-                result.AddRange(tempResult)
+                result.AddRange(GetTraceRoute(hostNameOrAddress, ttl + 1))
             End If
 
         Catch ex As Exception
