@@ -1,5 +1,3 @@
-Imports Microsoft.VisualBasic.ApplicationServices
-
 Module ParseCommandline
 
     Dim str_CmdLineArgs As ObjectModel.ReadOnlyCollection(Of String) = My.Application.CommandLineArgs

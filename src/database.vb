@@ -1,7 +1,4 @@
-Imports System.Data.Common
 Imports System.Data.SQLite
-Imports System.Runtime.Remoting
-Imports System.Runtime.Remoting.Contexts
 
 Module database
     Dim logger As NLog.Logger = NLog.LogManager.GetCurrentClassLogger()
